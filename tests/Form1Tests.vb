@@ -5,13 +5,18 @@
 Public Class Form1Tests
     Implements IDisposable
 
+    ' 終了する。が書く passjene.ini と、EStart のボタンが書く ESTART.ini の中身です。
+    Private Const Saved As String = """LUKE PERRY""" & vbCrLf & "12" & vbCrLf & """True""" & vbCrLf &
+                                    """False""" & vbCrLf & """True""" & vbCrLf
+    Private Const Marker As String = """E START アプリ""" & vbCrLf
+
     Private ReadOnly home As String = Environment.CurrentDirectory
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 
     Public Sub New()
         Directory.CreateDirectory(folder)
         Environment.CurrentDirectory = folder
-        File.WriteAllText("ESTART.ini", """E START アプリ""" & vbCrLf)
+        File.WriteAllText("ESTART.ini", Marker)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -46,8 +51,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub StartLoadsTheSettingsThatExitSaves()
-        File.WriteAllText("passjene.ini", """LUKE PERRY""" & vbCrLf & "12" & vbCrLf &
-                          """True""" & vbCrLf & """False""" & vbCrLf & """True""" & vbCrLf)
+        File.WriteAllText("passjene.ini", Saved)
         Using f As New Form1
             f.Show()
             Assert.Equal("LUKE PERRY", Field(f, "TextBox3").Text)
@@ -96,8 +100,7 @@ Public Class Form1Tests
             If Not ended Then program.Kill()
             Assert.True(ended)
         End Using
-        Assert.Equal("""LUKE PERRY""" & vbCrLf & "12" & vbCrLf & """True""" & vbCrLf & """False""" & vbCrLf &
-                     """True""" & vbCrLf, File.ReadAllText("passjene.ini"))
+        Assert.Equal(Saved, File.ReadAllText("passjene.ini"))
     End Sub
 
     Private Shared Function Windows() As String()
@@ -129,7 +132,7 @@ Public Class Form1Tests
                 f.Show()
             End Using
             Assert.Equal(1, offers)
-            Assert.Equal("""E START アプリ""" & vbCrLf, File.ReadAllText("ESTART.ini"))
+            Assert.Equal(Marker, File.ReadAllText("ESTART.ini"))
             Using f As New Form1
                 f.Show()
             End Using
