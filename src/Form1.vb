@@ -49,6 +49,8 @@ L0:
             mask = TextBox3.Text
             MakePASSWARD(str, mask, Val(TextBox2.Text))
             TextBox3.Text = mask
+        Else
+            str = ""
         End If
 
         TextBox5.Text = str
@@ -198,6 +200,7 @@ L0:
         Exit Sub
 L0:
         If writer IsNot Nothing Then writer.Close()
+        MsgBox(FileStr & " を作成できませんでした。" & vbCrLf & Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

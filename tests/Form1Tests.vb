@@ -86,6 +86,26 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub SaveButtonTellsWhenTheFileCannotBeMade()
+        Dim messages As Integer = 0
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each message As Form In Application.OpenForms.OfType(Of Form)().Where(Function(w) Not TypeOf w Is Form1).ToArray()
+                                           messages += 1
+                                           message.Close()
+                                       Next
+                                   End Sub
+            timer.Start()
+            Using f As New Form1
+                f.Show()
+                Field(f, "TextBox1").Text = "a/b"
+                Field(f, "Button2").PerformClick()
+            End Using
+        End Using
+        Assert.Equal(1, messages)
+    End Sub
+
+    <Fact>
     Public Sub ExitButtonSavesTheSettingsAndEnds()
         File.WriteAllText("passjene.ini", """LUKE PERRY"",12,""True"",""False"",""True""" & vbCrLf)
         Using program As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(Form1).Assembly.Location & """") With {
@@ -169,7 +189,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub NoClassTickedCopiesTheUserId()
-        Assert.Equal(" taro ", Password(" taro ", "LUKE PERRY", 8, False, False, False))
+    Public Sub NoClassTickedGivesNoPassword()
+        Assert.Equal("", Password(" taro ", "LUKE PERRY", 8, False, False, False))
     End Sub
 End Class
