@@ -40,11 +40,6 @@ L0:
         Dim str As String = TextBox1.Text
         Dim mask As String
 
-        If Trim(str) = "" Then
-
-        End If
-
-
         If (CheckBox1.Checked Or CheckBox2.Checked Or CheckBox3.Checked) Then
             mask = TextBox3.Text
             MakePASSWARD(str, mask, Val(TextBox2.Text))
