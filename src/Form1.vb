@@ -123,13 +123,12 @@ L0:
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim FileNumber As Integer
         Dim R1 As String
-        Dim rESTART As String
 
         On Error GoTo L0
         FileNumber = FreeFile()
 
         R1 = ""
-        rESTART = ESTARTF()
+        ESTARTF()
 
         Label6.Text = "マスクの例：" & vbCrLf &
             "JENNIE GARTH" & vbCrLf &
